@@ -111,6 +111,7 @@ Namespace ExcelStandIn
         Private ReadOnly _context As Object
         Private ReadOnly _items As New List(Of RibbonItem)
         Private ReadOnly _root As XElement
+        Private ReadOnly _stale As New List(Of String)
         Private ReadOnly _tips As New ToolTip()
         Private _applying As Boolean
 
@@ -142,7 +143,7 @@ Namespace ExcelStandIn
             Next
             Dim onLoad As String = root.@onLoad
             If onLoad IsNot Nothing Then CallBack(onLoad, Me)
-            RefreshAll()
+            MarkStale(Nothing)
         End Sub
 
         Private Function MakeControl(ByVal element As XElement) As Control
@@ -171,7 +172,9 @@ Namespace ExcelStandIn
             End Select
         End Function
 
+        ''' <summary>An item as the ribbon shows it, after the re-queries asked so far.</summary>
         Public Function Item(ByVal id As String) As RibbonItem
+            Requery()
             Return _items.First(Function(x) x.Id = id)
         End Function
 
@@ -216,19 +219,36 @@ Namespace ExcelStandIn
         End Function
 
         Public Sub InvalidateRibbon() Implements IRibbonUI.Invalidate
-            OnUiThread(AddressOf RefreshAll)
+            MarkStale(Nothing)
         End Sub
 
         Public Sub InvalidateRibbonControl(ByVal ControlID As String) Implements IRibbonUI.InvalidateControl
-            OnUiThread(Sub() RefreshItem(Item(ControlID)))
+            MarkStale(ControlID)
         End Sub
 
-        Private Sub OnUiThread(ByVal action As MethodInvoker)
-            If InvokeRequired Then BeginInvoke(action) Else action()
+        ''' <summary>
+        ''' Like Office, re-queries later on the UI thread, not inside the callback that asked;
+        ''' Nothing stands for every item.
+        ''' </summary>
+        Private Sub MarkStale(ByVal id As String)
+            SyncLock _stale
+                _stale.Add(id)
+            End SyncLock
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Requery))
         End Sub
 
-        Private Sub RefreshAll()
-            For Each target As RibbonItem In _items
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            BeginInvoke(New MethodInvoker(AddressOf Requery))
+        End Sub
+
+        Private Sub Requery()
+            Dim ids As List(Of String)
+            SyncLock _stale
+                ids = _stale.ToList()
+                _stale.Clear()
+            End SyncLock
+            For Each target As RibbonItem In _items.Where(Function(x) ids.Contains(Nothing) OrElse ids.Contains(x.Id))
                 RefreshItem(target)
             Next
         End Sub

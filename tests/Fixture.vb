@@ -73,8 +73,8 @@ Friend Module Fixture
     End Sub
 
     ''' <summary>
-    ''' Runs the action; each modal dialog it opens is handed to the next answer, and one that no
-    ''' answer is left for is cancelled and fails the test.
+    ''' Runs the action; each modal dialog it opens is handed to the next answer, which runs in the
+    ''' dialog's own message loop; one that no answer is left for is cancelled and fails the test.
     ''' </summary>
     Friend Sub Answer(ByVal action As Action, ByVal ParamArray answers As Action(Of Form)())
         Dim pending As New Queue(Of Action(Of Form))(answers)
@@ -88,12 +88,9 @@ Friend Module Fixture
                         met.Add(form)
                         Dim field As FieldInfo = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         Dialogs.Add(If(field Is Nothing, form.Text, CStr(field.GetValue(form))))
-                        If pending.Count = 0 Then
-                            unexpected += 1
-                            form.DialogResult = DialogResult.Cancel
-                        Else
-                            pending.Dequeue()(form)
-                        End If
+                        Dim reply As Action(Of Form) = Sub(f) f.DialogResult = DialogResult.Cancel
+                        If pending.Count = 0 Then unexpected += 1 Else reply = pending.Dequeue()
+                        form.BeginInvoke(New MethodInvoker(Sub() reply(form)))
                     Next
                 End Sub
             timer.Start()
@@ -116,9 +113,8 @@ Friend Module Fixture
 
     Friend Function ChooseFile(ByVal file As String) As Action(Of Form)
         Return Sub(form)
-                   Dim dialog As Object = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
-                   CType(dialog, FileDialog).FileName = file
-                   form.DialogResult = DialogResult.OK
+                   form.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                   CType(form.AcceptButton, Button).PerformClick()
                End Sub
     End Function
 
