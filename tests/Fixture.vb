@@ -49,6 +49,12 @@ Friend Module Fixture
         Return New ExcelHost(GetType(ExcelAddIn2.Ribbon1).Assembly.Location)
     End Function
 
+    ''' <summary>Logs 张三 in through the login group.</summary>
+    Friend Sub LogIn(ByVal host As ExcelHost)
+        host.Ribbon.Choose("cmbLogin", "张三")
+        Answer(Sub() host.Ribbon.Press("btnLogin"), TypeIn("123456"))
+    End Sub
+
     ''' <summary>The add-in's ribbon callbacks, for jobs that start behind the licence check.</summary>
     Friend Function Callbacks(ByVal host As ExcelHost) As ExcelAddIn2.Ribbon1
         Return CType(host.Extensibility, ExcelAddIn2.Ribbon1)

@@ -44,8 +44,7 @@ Public Class LoginTests
     <Fact>
     Public Sub Logout_ClearsUserAndLevel()
         Dim host = StartExcel()
-        host.Ribbon.Choose("cmbLogin", "张三")
-        Answer(Sub() host.Ribbon.Press("btnLogin"), TypeIn("123456"))
+        LogIn(host)
         Callbacks(host).Login_Exit(Control(host, "btnLogout"))
         Assert.Null(CurrentUser)
         Assert.Equal(0, UserLevel)

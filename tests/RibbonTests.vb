@@ -38,8 +38,7 @@ Public Class RibbonTests
     <Fact>
     Public Sub About_ShowsTrialStateAndLoggedInUser()
         Dim host = StartExcel()
-        host.Ribbon.Choose("cmbLogin", "张三")
-        Answer(Sub() host.Ribbon.Press("btnLogin"), TypeIn("123456"))
+        LogIn(host)
         Answer(Sub() host.Ribbon.Press("btnAbout"), Reply(DialogResult.OK))
         Assert.Contains("试用已到期", Dialogs.Single())
         Assert.Contains("张三", Dialogs.Single())
