@@ -2,7 +2,6 @@
 ' customUI XML and calls its callbacks by name, and shows Sheet1 in a grid. It is a plain host for
 ' trying the add-in here, not a spreadsheet.
 Imports System.Reflection
-Imports System.Xml.Linq
 Imports Microsoft.Office.Core
 Imports Microsoft.Office.Tools.Excel
 Imports Excel = Microsoft.Office.Interop.Excel
@@ -290,10 +289,9 @@ Namespace ExcelStandIn
         Private Sub ShowItem(ByVal target As RibbonItem)
             Dim page As TabPage = TryCast(target.Control, TabPage)
             If page IsNot Nothing Then
-                If target.Visible AndAlso Not TabPages.Contains(page) Then
-                    TabPages.Insert(_items.Where(Function(x) TypeOf x.Control Is TabPage AndAlso x.Visible).ToList().IndexOf(target), page)
-                ElseIf Not target.Visible Then
-                    TabPages.Remove(page)
+                If target.Visible <> TabPages.Contains(page) Then
+                    TabPages.Clear()
+                    TabPages.AddRange(_items.Where(Function(x) TypeOf x.Control Is TabPage AndAlso x.Visible).Select(Function(x) CType(x.Control, TabPage)).ToArray())
                 End If
                 Return
             End If
