@@ -39,12 +39,10 @@ Namespace ExcelStandIn
         Implements IRibbonControl
 
         Private ReadOnly _id As String
-        Private ReadOnly _context As Object
         Private ReadOnly _tag As String
 
         Public Sub New(ByVal id As String, ByVal context As Object, ByVal tag As String)
             _id = id
-            _context = context
             _tag = tag
         End Sub
 
@@ -90,12 +88,6 @@ Namespace ExcelStandIn
             Label = element.@label
             Supertip = element.@supertip
         End Sub
-
-        Public ReadOnly Property Kind As String
-            Get
-                Return Element.Name.LocalName
-            End Get
-        End Property
     End Class
 
     ''' <summary>
@@ -107,21 +99,17 @@ Namespace ExcelStandIn
         Implements IRibbonUI
 
         Private ReadOnly _callbacks As Object
-        Private ReadOnly _context As Object
         Private ReadOnly _items As New List(Of RibbonItem)
         Private ReadOnly _root As XElement
         Private ReadOnly _stale As New List(Of String)
         Private ReadOnly _tips As New ToolTip()
-        Private _applying As Boolean
 
         Public Sub New(ByVal callbacks As Object, ByVal customUI As String, ByVal context As Object)
             _callbacks = callbacks
-            _context = context
             Dock = DockStyle.Top
             Height = 200
             _root = XDocument.Parse(customUI).Root
-            Dim root As XElement = _root
-            For Each tab As XElement In root.Descendants().Where(Function(x) x.Name.LocalName = "tab")
+            For Each tab As XElement In _root.Descendants().Where(Function(x) x.Name.LocalName = "tab")
                 Dim page As New TabPage(If(tab.@label, If(tab.@idMso = "TabHome", "开始", tab.@idMso)))
                 Dim groups As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
                 page.Controls.Add(groups)
@@ -140,7 +128,7 @@ Namespace ExcelStandIn
                     Next
                 Next
             Next
-            Dim onLoad As String = root.@onLoad
+            Dim onLoad As String = _root.@onLoad
             If onLoad IsNot Nothing Then CallBack(onLoad, Me)
             MarkStale(Nothing)
         End Sub
