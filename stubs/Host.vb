@@ -39,10 +39,12 @@ Namespace ExcelStandIn
         Implements IRibbonControl
 
         Private ReadOnly _id As String
+        Private ReadOnly _context As Object
         Private ReadOnly _tag As String
 
         Public Sub New(ByVal id As String, ByVal context As Object, ByVal tag As String)
             _id = id
+            _context = context
             _tag = tag
         End Sub
 
