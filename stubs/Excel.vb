@@ -137,19 +137,8 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return If(_byRows, _rowCount, _rowCount * _columnCount)
-            End Get
-        End Property
-
         Public Function Activate() As Object
             _sheet.SelectArea(Row, Column, 1, 1)
-            Return True
-        End Function
-
-        Public Function [Select]() As Object
-            _sheet.SelectArea(Row, Column, _rowCount, _columnCount)
             Return True
         End Function
 
@@ -176,10 +165,7 @@ Namespace Microsoft.Office.Tools.Excel
     ''' The add-in base class. The host calls Load as Excel does when it loads an add-in.
     ''' </summary>
     Public MustInherit Class AddInBase
-        Public Event Startup As EventHandler
-        Public Event Shutdown As EventHandler
-
-        ''' <summary>Receives the host's Application before Startup.</summary>
+        ''' <summary>Receives the host's Application.</summary>
         Protected MustOverride Sub Initialize(ByVal application As Interop.Excel.Application)
 
         Protected Overridable Function CreateRibbonExtensibilityObject() As IRibbonExtensibility
@@ -188,13 +174,8 @@ Namespace Microsoft.Office.Tools.Excel
 
         Public Function Load(ByVal application As Interop.Excel.Application) As IRibbonExtensibility
             Initialize(application)
-            RaiseEvent Startup(Me, EventArgs.Empty)
             Return CreateRibbonExtensibilityObject()
         End Function
-
-        Public Sub Unload()
-            RaiseEvent Shutdown(Me, EventArgs.Empty)
-        End Sub
     End Class
 
 End Namespace

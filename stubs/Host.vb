@@ -14,7 +14,6 @@ Namespace ExcelStandIn
             System.Windows.Forms.Application.EnableVisualStyles()
             Dim host As New ExcelHost(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.dll"))
             System.Windows.Forms.Application.Run(New ExcelWindow(host))
-            host.AddIn.Unload()
         End Sub
     End Module
 

@@ -4,7 +4,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
 
     Public MustInherit Class Shape
         Public Property Name As String
-        Public Property BorderColor As Color = SystemColors.WindowText
         Friend MustOverride Sub Draw(ByVal g As Graphics)
     End Class
 
@@ -17,7 +16,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Public Property Y2 As Integer
 
         Friend Overrides Sub Draw(ByVal g As Graphics)
-            Using pen As New Pen(BorderColor)
+            Using pen As New Pen(SystemColors.WindowText)
                 g.DrawLine(pen, X1, Y1, X2, Y2)
             End Using
         End Sub

@@ -31,13 +31,20 @@ Namespace AccountForms
         ''' Each line of the settings file holds appName, section, key and value, split by tabs.
         ''' </summary>
         Private Function ReadSettings() As List(Of String())
+            If Not IO.File.Exists(ConfigFile()) Then Return New List(Of String())
+            Return IO.File.ReadAllLines(_configFile).Select(Function(line) line.Split(ControlChars.Tab)).Where(Function(f) f.Length = 4).ToList()
+        End Function
+
+        ''' <summary>
+        ''' The settings file, ExcelAddIn2\settings.txt under the user's application-data folder.
+        ''' </summary>
+        Private Function ConfigFile() As String
             If _configFile Is Nothing Then
                 Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "ExcelAddIn2")
                 IO.Directory.CreateDirectory(folder)
                 _configFile = IO.Path.Combine(folder, "settings.txt")
             End If
-            If Not IO.File.Exists(_configFile) Then Return New List(Of String())
-            Return IO.File.ReadAllLines(_configFile).Select(Function(line) line.Split(ControlChars.Tab)).Where(Function(f) f.Length = 4).ToList()
+            Return _configFile
         End Function
 
         Public Function GetSetting(ByVal appName As String, ByVal section As String, ByVal key As String) As String
@@ -49,7 +56,7 @@ Namespace AccountForms
             Dim lines As List(Of String()) = ReadSettings()
             lines.RemoveAll(Function(f) f(0) = appName AndAlso f(1) = section AndAlso f(2) = key)
             lines.Add({appName, section, key, CStr(setting)})
-            IO.File.WriteAllLines(_configFile, lines.Select(Function(f) String.Join(ControlChars.Tab, f)))
+            IO.File.WriteAllLines(ConfigFile(), lines.Select(Function(f) String.Join(ControlChars.Tab, f)))
         End Sub
 
         ''' <summary>
@@ -60,8 +67,7 @@ Namespace AccountForms
         End Function
 
         Public Sub ResetSettings()
-            ReadSettings()
-            IO.File.WriteAllText(_configFile, "")
+            IO.File.WriteAllText(ConfigFile(), "")
             DatabasePath = Nothing
             CurrentUser = Nothing
             UserLevel = 0
@@ -69,7 +75,8 @@ Namespace AccountForms
         End Sub
 
         ''' <summary>
-        ''' Reads the part library at DatabasePath into PartCache, ordered by code; no library, no parts.
+        ''' Reads the part library at DatabasePath into PartCache, ordered by code, a missing spec as
+        ''' ""; no library, no parts.
         ''' </summary>
         Public Sub RefreshData()
             Dim parts As New DataTable("Parts")
@@ -78,7 +85,7 @@ Namespace AccountForms
                 parts.Columns.Add("PartName")
                 parts.Columns.Add("PartSpec")
             Else
-                Using connection As SqliteConnection = OpenLibrary(), adapter As New SqliteDataAdapter("SELECT PartCode, PartName, PartSpec FROM Parts ORDER BY PartCode", connection)
+                Using connection As SqliteConnection = OpenLibrary(), adapter As New SqliteDataAdapter("SELECT PartCode, PartName, IFNULL(PartSpec, '') AS PartSpec FROM Parts ORDER BY PartCode", connection)
                     adapter.Fill(parts)
                 End Using
             End If

@@ -77,7 +77,7 @@ Namespace AccountForms
             LV1.BeginUpdate()
             LV1.Items.Clear()
             For Each row As DataRow In GetParts().Rows
-                Dim values As String() = {CStr(row("PartCode")), CStr(row("PartName")), If(IsDBNull(row("PartSpec")), "", CStr(row("PartSpec")))}
+                Dim values As String() = {CStr(row("PartCode")), CStr(row("PartName")), CStr(row("PartSpec"))}
                 Dim searched As String() = If(field <= 0, values, {values(field - 1)})
                 If String.IsNullOrEmpty(partText) OrElse searched.Any(Function(v) v.IndexOf(partText, StringComparison.OrdinalIgnoreCase) >= 0) Then
                     LV1.Items.Add(New ListViewItem(values))

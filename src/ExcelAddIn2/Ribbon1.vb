@@ -332,7 +332,7 @@ Namespace ExcelAddIn2
             Dim separator As String = Delimiter()
             Dim byCode As Boolean = GetSetting(ProductName, Section, "QueryBy") = "1"
             For Each part As DataRow In GetParts().Rows
-                Dim spec As String = If(IsDBNull(part("PartSpec")), "", CStr(part("PartSpec")))
+                Dim spec As String = CStr(part("PartSpec"))
                 If byCode AndAlso CStr(part("PartCode")) = text Then
                     cell.Offset(0, 1).Value = If(spec = "", CStr(part("PartName")), part("PartName") & separator & spec)
                     Return True
