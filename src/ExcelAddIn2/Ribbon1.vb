@@ -365,7 +365,7 @@ Namespace ExcelAddIn2
             Using connection As SqliteConnection = OpenMaster(GetSetting(ProductName, Section, "LoginDatabase")), command As New SqliteCommand("SELECT Password, UserLevel FROM Users WHERE UserName = @name", connection)
                 command.Parameters.AddWithValue("@name", CurrentUser)
                 Using reader As SqliteDataReader = command.ExecuteReader()
-                    If Not reader.Read() OrElse If(reader.IsDBNull(0), "", reader.GetString(0)) <> KeepAccess(password) Then
+                    If Not reader.Read() OrElse If(reader.IsDBNull(0), "", reader.GetString(0)) <> HashPassword(password) Then
                         MsgBox("密码错误。", MsgBoxStyle.Exclamation, Caption)
                     ElseIf reader.IsDBNull(1) OrElse reader.GetInt32(1) = 0 Then
                         MsgBox(CurrentUser & " 没有登录权限。", MsgBoxStyle.Exclamation, Caption)
@@ -587,7 +587,7 @@ Namespace ExcelAddIn2
         ''' <summary>
         ''' Shared, so it reads no instance state; the lowercase hex SHA-256 of the UTF-8 password.
         ''' </summary>
-        Private Shared Function KeepAccess(ByVal passwd As String) As String
+        Private Shared Function HashPassword(ByVal passwd As String) As String
             Using sha As System.Security.Cryptography.SHA256 = System.Security.Cryptography.SHA256.Create()
                 Return String.Concat(sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(If(passwd, ""))).Select(Function(b) b.ToString("x2")))
             End Using
