@@ -566,7 +566,7 @@ Namespace ExcelAddIn2
         ''' <summary>
         ''' A gallery action passes both the chosen item ID and its zero-based index.
         ''' </summary>
-        Public Sub MyGalleryMacro(ByVal control As IRibbonControl, ByVal selectedId As [String], ByVal selectedIndex As Integer)
+        Public Sub MyGalleryMacro(ByVal control As IRibbonControl, ByVal selectedId As String, ByVal selectedIndex As Integer)
             SaveSetting(ProductName, Section, "QueryBy", selectedIndex)
         End Sub
 
