@@ -55,7 +55,7 @@ Friend Module Fixture
         Answer(Sub() host.Ribbon.Press("btnLogin"), TypeIn("123456"))
     End Sub
 
-    ''' <summary>The add-in's ribbon callbacks, for jobs that start behind the licence check.</summary>
+    ''' <summary>The add-in's ribbon callbacks, for actions whose controls the licence check disables.</summary>
     Friend Function Callbacks(ByVal host As ExcelHost) As ExcelAddIn2.Ribbon1
         Return CType(host.Extensibility, ExcelAddIn2.Ribbon1)
     End Function
