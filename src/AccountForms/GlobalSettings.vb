@@ -32,7 +32,7 @@ Namespace AccountForms
         ''' </summary>
         Private Function ReadSettings() As List(Of String())
             If Not IO.File.Exists(ConfigFile()) Then Return New List(Of String())
-            Return IO.File.ReadAllLines(_configFile).Select(Function(line) line.Split(ControlChars.Tab)).Where(Function(f) f.Length = 4).ToList()
+            Return IO.File.ReadAllLines(ConfigFile()).Select(Function(line) line.Split(ControlChars.Tab)).Where(Function(f) f.Length = 4).ToList()
         End Function
 
         ''' <summary>

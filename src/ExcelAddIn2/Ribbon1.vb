@@ -397,7 +397,6 @@ Namespace ExcelAddIn2
             SaveSetting(ProductName, Section, "LoginDatabase", file)
             Login_Exit(control)
             Load_id()
-            myIRibbonUI.Invalidate()
         End Sub
 
         ''' <summary>
