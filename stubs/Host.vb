@@ -37,33 +37,15 @@ Namespace ExcelStandIn
     Friend Class RibbonControl
         Implements IRibbonControl
 
-        Private ReadOnly _id As String
-        Private ReadOnly _context As Object
-        Private ReadOnly _tag As String
-
         Public Sub New(ByVal id As String, ByVal context As Object, ByVal tag As String)
-            _id = id
-            _context = context
-            _tag = tag
+            Me.Id = id
+            Me.Context = context
+            Me.Tag = tag
         End Sub
 
         Public ReadOnly Property Id As String Implements IRibbonControl.Id
-            Get
-                Return _id
-            End Get
-        End Property
-
         Public ReadOnly Property Context As Object Implements IRibbonControl.Context
-            Get
-                Return _context
-            End Get
-        End Property
-
         Public ReadOnly Property Tag As String Implements IRibbonControl.Tag
-            Get
-                Return _tag
-            End Get
-        End Property
     End Class
 
     ''' <summary>One tab, group or control of the customUI and what its callbacks last said.</summary>
